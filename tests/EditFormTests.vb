@@ -33,7 +33,8 @@ Public Class EditFormTests
 		Return CType(form.ConfigPG.SelectedObject, iAgentConfig)
 	End Function
 
-	' Sets a setting through its grid item, as a user's edit does.
+	' Sets a setting through its item in the grid (Mono's GridEntry.SetValue), as a user's edit
+	' does: the grid raises PropertyValueChanged.
 	Private Sub Edit(ByVal name As String, ByVal value As Object)
 		Dim item As Object = form.ConfigPG.SelectedGridItem.Parent.GridItems(name)
 		Dim hiba As String = Nothing
