@@ -72,12 +72,14 @@ Partial Public Class EditForm
 
 	Private Sub EditForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 		If Not konfig.saved Then
-			' Cancel keeps the form open, Yes saves before closing, and No closes without saving.
+			' Cancel keeps the form open, Yes saves before closing (a save that is cancelled or fails
+			' keeps it open), and No closes without saving.
 			Select Case MsgBox("Menti a fájl módosításait?", vbYesNoCancel)
 				Case vbCancel
 					e.Cancel = True
 				Case vbYes
 					MenuSave_Click(sender, e)
+					e.Cancel = Not konfig.saved
 			End Select
 		End If
 	End Sub
@@ -85,7 +87,10 @@ Partial Public Class EditForm
 	Private Sub MenuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuOpen.Click
 		If Not konfig.saved Then
 			Dim vissza As MsgBoxResult = MsgBox("Menti a fájl módosításait?", MsgBoxStyle.YesNo)
-			If vissza = MsgBoxResult.Yes Then MenuSave_Click(sender, e)
+			If vissza = MsgBoxResult.Yes Then
+				MenuSave_Click(sender, e)
+				If Not konfig.saved Then Exit Sub
+			End If
 		End If
 
 		Dim openFileDialog1 As New OpenFileDialog()
@@ -137,6 +142,7 @@ Partial Public Class EditForm
 			Select Case MsgBox("Menti a fájl módosításait?", vbYesNoCancel)
 				Case vbYes
 					MenuSave_Click(sender, e)
+					If Not konfig.saved Then Exit Sub
 				Case vbCancel
 					Exit Sub
 			End Select

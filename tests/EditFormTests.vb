@@ -1,8 +1,9 @@
 Imports FOLTnet
+Imports System.Windows.Forms
 
-' The jobs of the editor, run through EditForm as its Sub Main creates it, with no dialog or
-' message box opened. Each test starts the form in a folder of its own, the working directory
-' from which it loads iagent.cfg.
+' The jobs of the editor, run through EditForm as its Sub Main creates it, with no file dialog
+' opened; Answer answers the message boxes. Each test starts the form in a folder of its own,
+' the working directory from which it loads iagent.cfg.
 Public Class EditFormTests
 	Implements IDisposable
 
@@ -39,6 +40,19 @@ Public Class EditFormTests
 		Dim item As Object = form.ConfigPG.SelectedGridItem.Parent.GridItems(name)
 		Dim hiba As String = Nothing
 		Assert.True(item.SetValue(value, hiba), hiba)
+	End Sub
+
+	' Answers the message boxes that the next step opens, in turn, as a user's clicks do.
+	Private Sub Answer(ByVal ParamArray answers As DialogResult())
+		Dim left As New Queue(Of DialogResult)(answers)
+		Dim clicker As New Timer With {.Interval = 50}
+		AddHandler clicker.Tick, Sub()
+			For Each box As Form In Application.OpenForms
+				If box IsNot form AndAlso box.Visible AndAlso left.Count > 0 Then box.DialogResult = left.Dequeue() : Exit For
+			Next
+			If left.Count = 0 Then clicker.Dispose()
+		End Sub
+		clicker.Start()
 	End Sub
 
 	Private Sub WriteIagentCfg(ByVal host As String, ByVal port As Integer, ByVal name As String)
@@ -106,6 +120,23 @@ Public Class EditFormTests
 		Edit("ServerHost", "szerver")
 		Assert.ThrowsAny(Of Exception)(Sub() Konfig().FromString(text))
 		Assert.Equal("szerver", Konfig().ServerHost)
+		Assert.False(Konfig().saved)
+	End Sub
+
+	' Yes in New and in closing, then a save that fails, keeps the edit and the window.
+	<Fact()> Public Sub YesWithAFailedSaveKeepsTheUnsavedSettings()
+		WriteIagentCfg("szerver", 9100, "ugynok")
+		Start()
+		Edit("ServerPort", 9200)
+		' A folder in the file's place makes the save fail.
+		File.Delete("iagent.cfg")
+		Directory.CreateDirectory("iagent.cfg")
+		Answer(DialogResult.Yes, DialogResult.OK)
+		form.MenuNew.PerformClick()
+		Assert.Equal(9200, Konfig().ServerPort)
+		Answer(DialogResult.Yes, DialogResult.OK)
+		form.MenuExit.PerformClick()
+		Assert.False(form.IsDisposed)
 		Assert.False(Konfig().saved)
 	End Sub
 
