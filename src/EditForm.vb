@@ -123,12 +123,11 @@ Partial Public Class EditForm
 	Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
 		e.Button.Pushed = True
 
-		' Buttons are matched by position, so this relies on the designer order New, Open, Save.
-		If e.Button Is ToolBar1.Buttons(0) Then
+		If e.Button Is NewTBB Then
 			MenuNew_Click(sender, e)
-		ElseIf e.Button Is ToolBar1.Buttons(1) Then
+		ElseIf e.Button Is OpenTBB Then
 			MenuOpen_Click(sender, e)
-		ElseIf e.Button Is ToolBar1.Buttons(2) Then
+		ElseIf e.Button Is SaveTBB Then
 			MenuSave_Click(sender, e)
 		End If
 
