@@ -100,11 +100,11 @@ Partial Public Class EditForm
 
 		If (openFileDialog1.ShowDialog() = DialogResult.OK) Then
 			Dim fs As System.IO.FileStream = Nothing
-			Dim sw As System.IO.StreamReader = Nothing
+			Dim sr As System.IO.StreamReader = Nothing
 			Try
 				fs = New System.IO.FileStream(openFileDialog1.FileName, System.IO.FileMode.Open)
-				sw = New System.IO.StreamReader(fs)
-				konfig.FromString(sw.ReadToEnd())
+				sr = New System.IO.StreamReader(fs)
+				konfig.FromString(sr.ReadToEnd())
 				ConfigPG.Refresh()
 				' Name and title change only after FromString succeeds, so a failed open keeps the
 				' previous file name.
@@ -113,7 +113,7 @@ Partial Public Class EditForm
 			Catch ex As Exception
 				MsgBox("Hiba történt az XML megnyitása során: " + ex.Message, MsgBoxStyle.OKOnly + MsgBoxStyle.Exclamation)
 			Finally
-				If Not sw Is Nothing Then sw.Close()
+				If Not sr Is Nothing Then sr.Close()
 				If Not fs Is Nothing Then fs.Close()
 			End Try
 
@@ -163,18 +163,18 @@ Partial Public Class EditForm
 		' The relative path is resolved against the current working directory.
 		If System.IO.File.Exists("iagent.cfg") Then
 			Dim fs As System.IO.FileStream = Nothing
-			Dim sw As System.IO.StreamReader = Nothing
+			Dim sr As System.IO.StreamReader = Nothing
 			Try
 				fs = New System.IO.FileStream("iagent.cfg", System.IO.FileMode.Open)
-				sw = New System.IO.StreamReader(fs)
-				konfig.FromString(sw.ReadToEnd())
+				sr = New System.IO.StreamReader(fs)
+				konfig.FromString(sr.ReadToEnd())
 				ConfigPG.Refresh()
 				fileName = "iagent.cfg"
 				Me.Text = headerText + " - " + fileName
 			Catch ex As Exception
 				MsgBox("Hiba történt az XML megnyitása során: " + ex.Message, MsgBoxStyle.OKOnly + MsgBoxStyle.Exclamation)
 			Finally
-				If Not sw Is Nothing Then sw.Close()
+				If Not sr Is Nothing Then sr.Close()
 				If Not fs Is Nothing Then fs.Close()
 			End Try
 		End If
