@@ -86,8 +86,7 @@ Partial Public Class EditForm
 
 	Private Sub MenuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuOpen.Click
 		If Not konfig.saved Then
-			Dim vissza As MsgBoxResult = MsgBox("Menti a fájl módosításait?", MsgBoxStyle.YesNo)
-			If vissza = MsgBoxResult.Yes Then
+			If MsgBox("Menti a fájl módosításait?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 				MenuSave_Click(sender, e)
 				If Not konfig.saved Then Exit Sub
 			End If
