@@ -1,5 +1,4 @@
 Imports FOLTnet
-Imports System.Windows.Forms
 
 ' The jobs of the editor, run through EditForm as its Sub Main creates it, with no file dialog
 ' opened; Answer answers the message boxes. Each test starts the form in a folder of its own,
